@@ -27,7 +27,7 @@ Module Module2
         If (Not res) Then
 
         End If
-        Return path
+        Return Split(path, vbNullChar)(0)
 
     End Function
 
@@ -54,7 +54,7 @@ Module Module2
 
     Public Function AppPath() As String
 
-        Dim path As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+        Dim path As String = System.IO.Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase).LocalPath)
         Return path
     End Function
 End Module

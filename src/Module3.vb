@@ -52,7 +52,8 @@ Friend Module Module3
         ' Code jour sur 2 caractères
         strCodeInstall = strCodeInstall & Format(Day(Now), "00")
 
-        strCodeInstall = strCodeInstall & Mid(astrSourceUserInstall1, Hour(Now), 1)
+        ' Code heure : de 0 à 23 h, du 1er au 24e caractère
+        strCodeInstall = strCodeInstall & Mid(astrSourceUserInstall1, Hour(Now) + 1, 1)
 
         strCodeInstall = strCodeInstall & Format(Minute(Now), "00")
 

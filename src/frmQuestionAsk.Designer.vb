@@ -39,21 +39,21 @@ Partial Class frmQuestionAsk
         '
         Me.optReponse1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.optReponse1.Location = New System.Drawing.Point(48, 104)
-        Me.optReponse1.Size = New System.Drawing.Size(152, 16)
+        Me.optReponse1.Size = New System.Drawing.Size(152, 20)
         Me.optReponse1.Text = "++"
         '
         'optReponse2
         '
         Me.optReponse2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.optReponse2.Location = New System.Drawing.Point(48, 128)
-        Me.optReponse2.Size = New System.Drawing.Size(152, 16)
+        Me.optReponse2.Size = New System.Drawing.Size(152, 20)
         Me.optReponse2.Text = "+"
         '
         'optReponse3
         '
         Me.optReponse3.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.optReponse3.Location = New System.Drawing.Point(48, 152)
-        Me.optReponse3.Size = New System.Drawing.Size(152, 16)
+        Me.optReponse3.Size = New System.Drawing.Size(152, 20)
         '
         'cmdOk
         '
@@ -66,14 +66,14 @@ Partial Class frmQuestionAsk
         '
         Me.optReponse4.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.optReponse4.Location = New System.Drawing.Point(48, 176)
-        Me.optReponse4.Size = New System.Drawing.Size(152, 16)
+        Me.optReponse4.Size = New System.Drawing.Size(152, 20)
         Me.optReponse4.Text = "-"
         '
         'optReponse5
         '
         Me.optReponse5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.optReponse5.Location = New System.Drawing.Point(48, 200)
-        Me.optReponse5.Size = New System.Drawing.Size(152, 16)
+        Me.optReponse5.Size = New System.Drawing.Size(152, 20)
         Me.optReponse5.Text = "- -"
         '
         'frmQuestionAsk

@@ -25,6 +25,9 @@ Partial Public Class frmQuestionnaireEdit
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' The Show methods choose the tab before ShowDialog and rely on SelectedIndexChanged to fill
+        ' it, which a TabControl raises only once its window exists.
+        Dim hTabControl As IntPtr = TabControl1.Handle
     End Sub
 
     Public Function ShowEdit(ByVal objQuestionnaire As CQuestionnaire) As Integer
@@ -173,7 +176,8 @@ Partial Public Class frmQuestionnaireEdit
 
     ''' <summary>
     ''' Counts the non-blank lines before the last line break, capped at 5. "a" CrLf "b" CrLf gives
-    ''' 2, while "a" CrLf "b" gives 1, since the segment after the final break is not examined.
+    ''' 2, while "a" CrLf "b" gives 1, since the segment after the final break is not examined. A
+    ''' line break typed in a text box under Mono is a lone Lf, and counts the same.
     ''' </summary>
     Private Function NbChoixFromText(ByVal strTexte As String) As Integer
         Dim strReponses(100) As String
@@ -181,7 +185,7 @@ Partial Public Class frmQuestionnaireEdit
         Dim intUbound As Int32
         Dim intNbReponses As Integer
 
-        strReponses = Split(strTexte, vbCrLf)
+        strReponses = Split(Replace(strTexte, vbCrLf, vbLf), vbLf)
         intUbound = UBound(strReponses)
         intNbReponses = 0
         If (intUbound > 0) Then
@@ -309,8 +313,9 @@ Partial Public Class frmQuestionnaireEdit
                 MiseAJourDetails()
                 lstQuestions.DataSource = m_Questionnaire.Questions
                 HSQuestions.Minimum = 0
-                ' The scrollbar range is one position per question, 0 to Count - 1.
-                HSQuestions.Maximum = lstQuestions.Items.Count - 1
+                ' The scrollbar range is one position per question, 0 to Count - 1, and 0 alone for
+                ' an empty list, where Value = 0 would be out of range.
+                HSQuestions.Maximum = Math.Max(lstQuestions.Items.Count - 1, 0)
                 HSQuestions.Value = 0
                 If lstQuestions.Items.Count > 0 Then
                     lstQuestions.SelectedIndex = 0
@@ -471,20 +476,25 @@ Partial Public Class frmQuestionnaireEdit
 
         objQuestion = CType(lstQuestions.SelectedItem, CQuestion)
 
-        ' When the last question is deleted, the selection first moves to the one before it so a
-        ' valid selection survives the rebind. If it was the only question, the selection becomes
-        ' -1.
+        ' When the last question is deleted, the scrollbar first moves to the one before it, which
+        ' selects it and shows it in the edit boxes, so a valid selection survives the rebind and
+        ' the boxes no longer hold the deleted question. If it was the only question, the
+        ' selection becomes -1 and the boxes are emptied, so that the scrollbar's change on the
+        ' rebind writes nothing back.
         If lstQuestions.SelectedIndex = lstQuestions.Items.Count - 1 Then
             If lstQuestions.Items.Count <= 1 Then
                 lstQuestions.SelectedIndex = -1
+                txtQuestion.Text = ""
             Else
-                lstQuestions.SelectedIndex = lstQuestions.Items.Count - 2
+                HSQuestions.Value = lstQuestions.Items.Count - 2
             End If
         End If
 
         m_Questionnaire.Questions.Remove(objQuestion)
         m_Return = CRDialog.QuestionsModifiées
 
+        ' The ArrayList tells no one of the removal: the list's position is brought back within it.
+        CType(lstQuestions.BindingContext(m_Questionnaire.Questions), System.Windows.Forms.CurrencyManager).Refresh()
         lstQuestions.DataSource = Nothing
         lstQuestions.DataSource = m_Questionnaire.Questions
         HSQuestions.Maximum = lstQuestions.Items.Count - 1

@@ -131,8 +131,9 @@ Public Class frmQuestionnaireNew
             Me.lstQuestions.DataSource = oTypeQuestionnaire.Questions
             Me.HSQuestions.Minimum = 0
             ' With LargeChange = 1, Value can reach Maximum, so Count - 1 makes the last question
-            ' reachable. For 5 questions the values run 0 to 4.
-            Me.HSQuestions.Maximum = Me.lstQuestions.Items.Count - 1
+            ' reachable. For 5 questions the values run 0 to 4; an empty list keeps 0 alone, where
+            ' Value = 0 would be out of range.
+            Me.HSQuestions.Maximum = Math.Max(Me.lstQuestions.Items.Count - 1, 0)
             Me.HSQuestions.Value = 0
 
             If Me.lstQuestions.Items.Count > 0 Then Me.lstQuestions.SelectedIndex = 0
@@ -160,7 +161,7 @@ Public Class frmQuestionnaireNew
         Dim oTypeQuestionnaire As CTypeQuestionnaire = Me.cboTypesQuestionnaires.SelectedItem
         Me.lstQuestions.DataSource = oTypeQuestionnaire.Questions
         Me.HSQuestions.Minimum = 0
-        Me.HSQuestions.Maximum = Me.lstQuestions.Items.Count - 1
+        Me.HSQuestions.Maximum = Math.Max(Me.lstQuestions.Items.Count - 1, 0)
         Me.HSQuestions.Value = 0
 
         If Me.lstQuestions.Items.Count > 0 Then Me.lstQuestions.SelectedIndex = 0

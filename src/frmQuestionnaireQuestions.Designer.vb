@@ -39,7 +39,7 @@ Partial Class frmQuestionnaireQuestions
         Me.lblQuestionnaireCode.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.lblQuestionnaireCode.ForeColor = System.Drawing.Color.Blue
         Me.lblQuestionnaireCode.Location = New System.Drawing.Point(16, 8)
-        Me.lblQuestionnaireCode.Size = New System.Drawing.Size(208, 16)
+        Me.lblQuestionnaireCode.Size = New System.Drawing.Size(208, 20)
         Me.lblQuestionnaireCode.Text = "ici nom du questionnaire"
         Me.lblQuestionnaireCode.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '

@@ -22,8 +22,9 @@ Public Class frmQuestionnaireQuestions
         lblQuestionnaireCode.Text = strCodeQuestionnaire
         lstQuestions.DataSource = m_Questions
         Me.HSQuestions.Minimum = 0
-        ' The scroll bar value is the question index, so its range is 0 to Count - 1.
-        Me.HSQuestions.Maximum = Me.lstQuestions.Items.Count - 1
+        ' The scroll bar value is the question index, so its range is 0 to Count - 1, and 0 alone
+        ' for an empty list, where Value = 0 would be out of range.
+        Me.HSQuestions.Maximum = Math.Max(Me.lstQuestions.Items.Count - 1, 0)
         Me.HSQuestions.Value = 0
         If lstQuestions.Items.Count > 0 Then lstQuestions.SelectedIndex = 0
         RefreshButtons()
@@ -51,17 +52,22 @@ Public Class frmQuestionnaireQuestions
         m_Return = CRDialog.QuestionsModifiées
         Dim q As CQuestion
         q = lstQuestions.SelectedItem
-        ' When deleting the last question, select the one before it first so the selection stays
-        ' in range; deleting the only question leaves no selection.
+        ' When deleting the last question, move the scrollbar to the one before it first, which
+        ' selects it and shows it in the edit boxes, so the selection stays in range and the boxes
+        ' no longer hold the deleted question; deleting the only question leaves no selection and
+        ' empty boxes, so that the scrollbar's change on the rebind writes nothing back.
         If lstQuestions.SelectedIndex = lstQuestions.Items.Count - 1 Then
             If lstQuestions.Items.Count > 1 Then
-                lstQuestions.SelectedIndex = lstQuestions.Items.Count - 2
+                HSQuestions.Value = lstQuestions.Items.Count - 2
             Else
                 lstQuestions.SelectedIndex = -1
+                txtQuestion.Text = ""
             End If
         End If
         m_Questions.Remove(q)
 
+        ' The ArrayList tells no one of the removal: the list's position is brought back within it.
+        CType(lstQuestions.BindingContext(m_Questions), System.Windows.Forms.CurrencyManager).Refresh()
         lstQuestions.DataSource = Nothing
         lstQuestions.DataSource = m_Questions
         HSQuestions.Maximum = lstQuestions.Items.Count - 1

@@ -45,7 +45,7 @@ Partial Class frmSplash
         Me.lblVersion.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold)
         Me.lblVersion.ForeColor = System.Drawing.Color.Red
         Me.lblVersion.Location = New System.Drawing.Point(16, 112)
-        Me.lblVersion.Size = New System.Drawing.Size(200, 17)
+        Me.lblVersion.Size = New System.Drawing.Size(200, 20)
         Me.lblVersion.Text = "Version Béta"
         Me.lblVersion.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
@@ -75,7 +75,7 @@ Partial Class frmSplash
         Me.lblDateLimite.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold)
         Me.lblDateLimite.ForeColor = System.Drawing.Color.Red
         Me.lblDateLimite.Location = New System.Drawing.Point(16, 136)
-        Me.lblDateLimite.Size = New System.Drawing.Size(200, 17)
+        Me.lblDateLimite.Size = New System.Drawing.Size(200, 20)
         Me.lblDateLimite.Text = "limitée au"
         Me.lblDateLimite.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '

@@ -448,15 +448,19 @@ Module modGlobal
                 SaveConfig()
             End If
         Else
-            ' LoadConfig runs again after every language change, and the template loaders only
-            ' append. Both lists are emptied first so entries are not duplicated.
-            gobjListesChoix.Clear()
-            gobjTypeQuestionnaires.Clear()
-            If gstrLangue = "français" Then
-                LoadTypeQuestionnairesfrench()
-            ElseIf gstrLangue = "english" Then
-                LoadTypeQuestionnairesEnglish()
-            End If
+            ' No language file: the texts are the built-in ones, even after a language file was
+            ' loaded earlier in this run.
+            gobjLngFile = New Lngfile
+        End If
+        ' LoadConfig runs again after every language change, and the template loaders only
+        ' append. Both lists are emptied first so entries are not duplicated. A language file
+        ' translates the French texts, so it gets the French templates.
+        gobjListesChoix.Clear()
+        gobjTypeQuestionnaires.Clear()
+        If gstrLangue = "english" Then
+            LoadTypeQuestionnairesEnglish()
+        Else
+            LoadTypeQuestionnairesfrench()
         End If
     End Sub
 
