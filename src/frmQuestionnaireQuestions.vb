@@ -128,8 +128,13 @@ Public Class frmQuestionnaireQuestions
         If Trim(txtQuestion.Text) = "" Then
             m_Return = CRDialog.QuestionsModifiées
             m_Questions.Remove(lstQuestions.SelectedItem)
+            ' The ArrayList tells no one of the removal: the list's position is brought back within it.
+            CType(lstQuestions.BindingContext(m_Questions), System.Windows.Forms.CurrencyManager).Refresh()
             lstQuestions.DataSource = Nothing
             lstQuestions.DataSource = m_Questions
+            ' No selection while the boxes are still blank, so that the scrollbar's step back in the
+            ' refresh below removes no other question.
+            lstQuestions.SelectedIndex = -1
         Else
             Dim q As CQuestion
             q = lstQuestions.SelectedItem
