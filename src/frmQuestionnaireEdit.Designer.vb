@@ -453,6 +453,7 @@ Partial Public Class frmQuestionnaireEdit
         '
         'frmQuestionnaireEdit
         '
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Controls.Add(Me.TabControl1)
         Me.Menu = Me.MainMenu1
         Me.Text = "Questionnaire"

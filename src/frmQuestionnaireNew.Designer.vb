@@ -165,6 +165,7 @@ Partial Class frmQuestionnaireNew
         '
         'frmQuestionnaireNew
         '
+        Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Controls.Add(Me.cmdOk)
         Me.Controls.Add(Me.pnl1)
         Me.Controls.Add(Me.HSQuestions)
