@@ -228,8 +228,8 @@ Partial Public Class frmQuestionnaireEdit
                     m_Return = CRDialog.QuestionsModifiées
                     m_Questionnaire.Questions.Remove(lstQuestions.SelectedItem)
                     ' Clearing the data source first forces the list to rebind to the changed
-                    ' collection, once its position is brought back within it.
-                    CType(lstQuestions.BindingContext(m_Questionnaire.Questions), System.Windows.Forms.CurrencyManager).Refresh()
+                    ' collection.
+                    RecaleListe(lstQuestions, m_Questionnaire.Questions)
                     lstQuestions.DataSource = Nothing
                     lstQuestions.DataSource = m_Questionnaire.Questions
                     ' No selection while the boxes are still blank, so that the scrollbar's step
@@ -497,8 +497,7 @@ Partial Public Class frmQuestionnaireEdit
         m_Questionnaire.Questions.Remove(objQuestion)
         m_Return = CRDialog.QuestionsModifiées
 
-        ' The ArrayList tells no one of the removal: the list's position is brought back within it.
-        CType(lstQuestions.BindingContext(m_Questionnaire.Questions), System.Windows.Forms.CurrencyManager).Refresh()
+        RecaleListe(lstQuestions, m_Questionnaire.Questions)
         lstQuestions.DataSource = Nothing
         lstQuestions.DataSource = m_Questionnaire.Questions
         HSQuestions.Maximum = lstQuestions.Items.Count - 1
@@ -596,8 +595,7 @@ Partial Public Class frmQuestionnaireEdit
             If m_Questionnaire.Reunions.Count = 0 Then
                 m_Questionnaire.Runned = False
             End If
-            ' The ArrayList tells no one of the removal: the list's position is brought back within it.
-            CType(cboReunions.BindingContext(m_Questionnaire.Reunions), System.Windows.Forms.CurrencyManager).Refresh()
+            RecaleListe(cboReunions, m_Questionnaire.Reunions)
             cboReunions.DataSource = Nothing
             cboReunions.DataSource = m_Questionnaire.Reunions
             If cboReunions.Items.Count > 0 Then

@@ -66,8 +66,7 @@ Public Class frmQuestionnaireQuestions
         End If
         m_Questions.Remove(q)
 
-        ' The ArrayList tells no one of the removal: the list's position is brought back within it.
-        CType(lstQuestions.BindingContext(m_Questions), System.Windows.Forms.CurrencyManager).Refresh()
+        RecaleListe(lstQuestions, m_Questions)
         lstQuestions.DataSource = Nothing
         lstQuestions.DataSource = m_Questions
         HSQuestions.Maximum = lstQuestions.Items.Count - 1
@@ -128,8 +127,7 @@ Public Class frmQuestionnaireQuestions
         If Trim(txtQuestion.Text) = "" Then
             m_Return = CRDialog.QuestionsModifiées
             m_Questions.Remove(lstQuestions.SelectedItem)
-            ' The ArrayList tells no one of the removal: the list's position is brought back within it.
-            CType(lstQuestions.BindingContext(m_Questions), System.Windows.Forms.CurrencyManager).Refresh()
+            RecaleListe(lstQuestions, m_Questions)
             lstQuestions.DataSource = Nothing
             lstQuestions.DataSource = m_Questions
             ' No selection while the boxes are still blank, so that the scrollbar's step back in the

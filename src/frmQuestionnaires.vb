@@ -16,9 +16,8 @@ Public Class frmQuestionnaires
     Private Const FRM_NAME As String = "questionnaires"
 
     Private Sub RefreshListe()
-        ' An ArrayList raises no change notifications: its position is brought back within it and
-        ' the list is unbound and rebound.
-        CType(lstQuestionnaires.BindingContext(gobjQuestionnaires), System.Windows.Forms.CurrencyManager).Refresh()
+        ' An ArrayList raises no change notifications, so the list is unbound and rebound.
+        RecaleListe(lstQuestionnaires, gobjQuestionnaires)
         lstQuestionnaires.DataSource = Nothing
         lstQuestionnaires.DataSource = gobjQuestionnaires
     End Sub

@@ -579,4 +579,13 @@ reloadconfig:
         Return loCfgFile.WriteConfigInfo(aSection, aKey, aValue)
     End Function
 
+    ''' <summary>
+    ''' An ArrayList tells no one of a removal, so a list bound to it can keep a position past its
+    ''' end, which the next rebind selects and Mono refuses. Called after a removal, before the
+    ''' rebind: the position is brought back within the list.
+    ''' </summary>
+    Public Sub RecaleListe(ByVal objControl As ListControl, ByVal objListe As ArrayList)
+        CType(objControl.BindingContext(objListe), CurrencyManager).Refresh()
+    End Sub
+
 End Module
