@@ -175,8 +175,8 @@ Partial Public Class frmQuestionnaireEdit
     End Sub
 
     ''' <summary>
-    ''' Counts the non-blank lines before the last line break, capped at 5. "a" CrLf "b" CrLf gives
-    ''' 2, while "a" CrLf "b" gives 1, since the segment after the final break is not examined. A
+    ''' Counts the non-blank lines, capped at 5, the last one included whether or not a line break
+    ''' follows it: "a" CrLf "b" CrLf and "a" CrLf "b" both give 2, as ClisteChoix.FromText counts. A
     ''' line break typed in a text box under Mono is a lone Lf, and counts the same.
     ''' </summary>
     Private Function NbChoixFromText(ByVal strTexte As String) As Integer
@@ -188,16 +188,14 @@ Partial Public Class frmQuestionnaireEdit
         strReponses = Split(Replace(strTexte, vbCrLf, vbLf), vbLf)
         intUbound = UBound(strReponses)
         intNbReponses = 0
-        If (intUbound > 0) Then
-            For i = 0 To intUbound - 1
-                If intNbReponses = 5 Then
-                    Exit For
-                End If
-                If (Trim(strReponses(i)) <> "") Then
-                    intNbReponses = intNbReponses + 1
-                End If
-            Next
-        End If
+        For i = 0 To intUbound
+            If intNbReponses = 5 Then
+                Exit For
+            End If
+            If (Trim(strReponses(i)) <> "") Then
+                intNbReponses = intNbReponses + 1
+            End If
+        Next
         NbChoixFromText = intNbReponses
     End Function
 

@@ -51,3 +51,17 @@ Public Class QuestionTests
         Assert.Equal(0, CType(objQuestionnaire.Questions(0), CQuestion).Reponse(1))
     End Sub
 End Class
+
+' The question editor freezes a question's answer count once a survey has run; it counts the
+' edited answers as FromText will store them.
+Public Class AnswerCountTests
+    <Theory>
+    <InlineData("Yes" & vbLf & "Partly" & vbLf & "No" & vbLf & "Maybe", 4)>
+    <InlineData("Yes" & vbCrLf & "Partly" & vbCrLf & vbCrLf & "No" & vbCrLf, 3)>
+    <InlineData("1" & vbLf & "2" & vbLf & "3" & vbLf & "4" & vbLf & "5" & vbLf & "6", 5)>
+    Public Sub TheEditorCountsEveryNonBlankLineUpToFive(ByVal strTexte As String, ByVal intNbChoix As Integer)
+        Dim frmEdit As Object = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(frmQuestionnaireEdit))
+        Dim objMethode = GetType(frmQuestionnaireEdit).GetMethod("NbChoixFromText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Assert.Equal(intNbChoix, objMethode.Invoke(frmEdit, New Object() {strTexte}))
+    End Sub
+End Class
