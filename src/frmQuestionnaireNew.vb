@@ -275,6 +275,14 @@ Public Class frmQuestionnaireNew
         'Fin de Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
     End Sub
 
+    ''' Méthodes : MenuItem2_Click()
+    ''' clic menu quitter ( sender)
+    ''' accepte en entrée : ByVal sender As System.Object, ByVal e As System.EventArgs
+    ''' retour : Pas une donnée de retour
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        Me.Close()
+    End Sub
+
     ''' Méthodes :okpour annuler()
     ''' retour : Boolean
     Private Function okpourannuler() As Boolean
