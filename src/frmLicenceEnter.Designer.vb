@@ -42,7 +42,7 @@ Partial Class frmLicenceEnter
         '
         Me.lblNumSerie.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Bold)
         Me.lblNumSerie.Location = New System.Drawing.Point(32, 64)
-        Me.lblNumSerie.Size = New System.Drawing.Size(184, 16)
+        Me.lblNumSerie.Size = New System.Drawing.Size(184, 20)
         Me.lblNumSerie.Text = "Label2"
         '
         'txtNumUser

@@ -545,6 +545,7 @@ reloadconfig:
                     '--------------------------------------------
                     Dim frmLicenceEnter As New frmLicenceEnter
                     frmLicenceEnter.ShowDialog()
+                    frmLicenceEnter.Dispose()
                     If LicenceOk() Then
                         SaveQuestionnaires()
                     End If
