@@ -25,7 +25,7 @@ Module Module2
         End Try
 
         If (Not res) Then
-
+            Return Nothing
         End If
         Return Split(path, vbNullChar)(0)
 

@@ -41,12 +41,10 @@ Public Class frmQuestion
     End Function
 
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
-        ' The question text is written before the answers are checked, so it stays changed even
-        ' when the check fails.
-        m_objQuestion.Texte = txtTexte.Text
         Dim objListeChoix As New ClisteChoix
-        ' On failure the form stays open and the question keeps its previous ListeChoix.
+        ' On failure the form stays open and the question keeps its previous text and ListeChoix.
         If objListeChoix.FromText(txtReponses.Text) Then
+            m_objQuestion.Texte = txtTexte.Text
             m_objQuestion.ListeChoix = objListeChoix
             ' The mode set by ShowEdit or ShowNew decides which result code the caller gets.
             m_Return = CType(IIf(m_Mode = "edit", CRDialog.QuestionsModifiées, CRDialog.NouvelleQuestion), CRDialog)

@@ -567,8 +567,10 @@ Partial Public Class frmQuestionnaireEdit
 
     Private Sub frmQuestionnaireEdit_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' The title is validated only when closing from the Details tab. From other pages the
-        ' stored code stays as last saved.
+        ' stored code stays as last saved; from Questions the edit boxes are saved, as a page
+        ' change saves them.
         If TabControl1.SelectedIndex <> 0 Then
+            If TabControl1.SelectedIndex = 1 Then MiseAjourQuestionsReponses()
             Exit Sub
         End If
 

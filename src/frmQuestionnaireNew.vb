@@ -71,7 +71,10 @@ Public Class frmQuestionnaireNew
         m_Return = CRDialog.NouveauQuestionnaire
         Me.Text = GetTextelangue("Questionnaire", "Questionnaire")
         Me.txtCode.Text = objQuestionnaire.Code
+        ' Load selects this type once the list is bound.
         Me.cboTypesQuestionnaires.SelectedItem = m_Questionnaire.TypeQuestionnaire
+        ' Its questions are kept, as Closing stores m_Questions back into the questionnaire.
+        m_Questions = objQuestionnaire.Questions.Clone
         RefreshButtons()
         Me.ShowDialog()
         Return m_Return
@@ -85,9 +88,9 @@ Public Class frmQuestionnaireNew
     Private Sub frmEvent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Loadlanguage()
         Me.cboTypesQuestionnaires.DataSource = gobjTypeQuestionnaires
-        ' Selecting index 0 raises SelectedIndexChanged, which loads the first type's model
-        ' questions.
-        If Me.cboTypesQuestionnaires.Items.Count > 0 Then Me.cboTypesQuestionnaires.SelectedIndex = 0
+        ' Selecting raises SelectedIndexChanged, which loads the type's model questions: the
+        ' questionnaire's own type for ShowEdit, else the first.
+        If Me.cboTypesQuestionnaires.Items.Count > 0 Then Me.cboTypesQuestionnaires.SelectedIndex = Math.Max(gobjTypeQuestionnaires.IndexOf(m_Questionnaire.TypeQuestionnaire), 0)
     End Sub
 
     ''' Méthodes : ChampsOk()

@@ -152,7 +152,7 @@ Module modGlobal
 
         loTypeQuestionnaire.AjouteQuestion( _
             "Comment évaluez-vous l’équilibre de cette équipe projet entre le respect de l’agenda, la qualité des débats et les modalités de prise de décision ?", _
-            loChoixNon)
+            loChoixGood)
         loTypeQuestionnaire.AjouteQuestion( _
             "Les décisions prises au cours de cette réunion projet vous semblent elles compatibles avec vos contraintes métier ? ", _
             loChoixNon)
@@ -313,7 +313,7 @@ Module modGlobal
 
         loTypeQuestionnaire.AjouteQuestion( _
             "How do you evaluate this planning team’s balance between  the respect of the agenda, the quality of the debates and the modalities of decision taking?", _
-            loChoixNon)
+            loChoixGood)
         loTypeQuestionnaire.AjouteQuestion( _
             "Do you think the decisions taken during this planning meeting are compatible with your professional constraints?", _
             loChoixNon)
@@ -404,6 +404,7 @@ Module modGlobal
         Next
         xwt.WriteEndElement()
         xwt.Flush()
+        xwt.Close()
     End Sub
 
     ''' <summary>
@@ -477,6 +478,7 @@ Module modGlobal
             MsgBox("Your version of Calromex is quite old : we suggest you to download a recent version you can download for free at www.calromex.example." & vbCrLf & vbCrLf & _
             "Votre version de Calromex commence à être ancienne, nous vous suggérons de télécharger gratuitement une version plus récente sur le site www.calromex.example.", MsgBoxStyle.Information, NOM_APPLI)
         End If
+        Dim bRelance As Boolean = False
 reloadconfig:
         LoadConfig()
 
@@ -505,8 +507,9 @@ reloadconfig:
             System.IO.File.Copy("database.xml", gstrFichierDatabase, False)
             System.IO.File.Delete("database.xml")
         End If
-        ' chargement questionnaires
-        LoadQuestionnaires()
+        ' chargement questionnaires, on the first pass only: after a language change the ones in
+        ' memory, edits included, are kept.
+        If Not bRelance Then LoadQuestionnaires()
 
         ' Attente minimum 2 sec
         While DateDiff(DateInterval.Second, dteSplashStart, Now) < 2
@@ -526,8 +529,10 @@ reloadconfig:
         '-----------------------
         If gstrOldLangue <> gstrLangue Then
             ' A language change in the main form restarts from LoadConfig. The templates are
-            ' rebuilt in the new language and the questionnaires are reread from the file. The
-            ' save prompt is skipped on this pass.
+            ' rebuilt in the new language and a new splash shows; the questionnaires in memory
+            ' are kept. The save prompt is skipped on this pass.
+            objSplash.Close()
+            bRelance = True
             GoTo reloadconfig
         End If
 

@@ -69,7 +69,7 @@ Public Class LanguageTests
                 Next
             Next
         Next
-        Assert.Equal("1,4,5,5,2,/44444/45545/4554444/24/44/", astrFormes(0))
+        Assert.Equal("1,4,5,5,2,/44444/45545/4554544/24/44/", astrFormes(0))
         Assert.Equal(astrFormes(0), astrFormes(1))
     End Sub
 End Class

@@ -65,3 +65,33 @@ Public Class AnswerCountTests
         Assert.Equal(intNbChoix, objMethode.Invoke(frmEdit, New Object() {strTexte}))
     End Sub
 End Class
+
+' The question editor (frmQuestion), shown as the program shows it; a Timer answers its message.
+Public Class QuestionEditorTests
+    <Fact>
+    Public Sub ACancelAfterARefusedAnswerCountKeepsTheQuestionAsItWas()
+        gstrLangue = "english"
+        Dim objListe As New ClisteChoix
+        objListe.FromText("Yes" & vbCrLf & "No")
+        Dim objQuestion As New CQuestion("Useful?", objListe)
+        Dim frm As New frmQuestion
+        Dim tmrMessage As New System.Windows.Forms.Timer
+        tmrMessage.Interval = 200
+        AddHandler tmrMessage.Tick, Sub(s, e)
+                                        For Each frmOuverte As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                                            If Not frmOuverte Is frm Then tmrMessage.Stop() : frmOuverte.Close() : Exit For
+                                        Next
+                                    End Sub
+        AddHandler frm.Shown, Sub(s, e)
+                                  frm.txtTexte.Text = "Useful today?"
+                                  frm.txtReponses.Text = "Only one"
+                                  tmrMessage.Start()
+                                  frm.cmdOk.PerformClick()
+                                  frm.cmdCancel.PerformClick()
+                              End Sub
+
+        Assert.Equal(CInt(CRDialog.Annuler), frm.ShowEdit(objQuestion))
+        Assert.Equal("Useful?", objQuestion.Texte)
+        Assert.Equal(2, objQuestion.NbChoix)
+    End Sub
+End Class
