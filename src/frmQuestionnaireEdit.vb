@@ -275,7 +275,7 @@ Partial Public Class frmQuestionnaireEdit
         Dim objReunion As CReunion
 
         objReunion = New CReunion(m_Questionnaire)
-        If objReunion.DialogNew = 5 Then
+        If objReunion.DialogNew = CRDialog.NouvelleReunion Then
             ' Runned is set first so question and answer counts are locked from now on.
             m_Questionnaire.Runned = True
             m_Questionnaire.AddReunion(objReunion)
@@ -513,8 +513,8 @@ Partial Public Class frmQuestionnaireEdit
 
         objQuestion = CType(lstQuestions.SelectedItem, CQuestion)
 
-        ' The list is rebound only when the editor returns 4.
-        If objQuestion.DialogEdit = 4 Then
+        ' The list is rebound only when the editor returns QuestionsModifiées.
+        If objQuestion.DialogEdit = CRDialog.QuestionsModifiées Then
             m_Return = CRDialog.QuestionsModifiées
             lstQuestions.DataSource = Nothing
             lstQuestions.DataSource = m_Questionnaire.Questions
@@ -532,7 +532,7 @@ Partial Public Class frmQuestionnaireEdit
         MiseAjourQuestionsReponses()
 
         Dim objQuestion As New CQuestion
-        If objQuestion.DialogNew = 3 Then
+        If objQuestion.DialogNew = CRDialog.NouvelleQuestion Then
             m_Questionnaire.AddQuestion(objQuestion)
             m_Return = CRDialog.QuestionsModifiées
             lstQuestions.DataSource = Nothing

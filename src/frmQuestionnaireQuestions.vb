@@ -105,7 +105,7 @@ Public Class frmQuestionnaireQuestions
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
         MiseAjourQuestionsReponses()
         Dim q As New CQuestion
-        If q.DialogNew = 3 Then
+        If q.DialogNew = CRDialog.NouvelleQuestion Then
             m_Return = CRDialog.QuestionsModifiées
             m_Questions.Add(q)
             lstQuestions.DataSource = Nothing
@@ -163,7 +163,7 @@ Public Class frmQuestionnaireQuestions
         If lstQuestions.SelectedIndex >= 0 Then
             Dim q As New CQuestion
             q = lstQuestions.SelectedItem
-            If q.DialogEdit = 4 Then
+            If q.DialogEdit = CRDialog.QuestionsModifiées Then
                 m_Return = CRDialog.QuestionsModifiées
                 lstQuestions.DataSource = Nothing
                 lstQuestions.DataSource = m_Questions
