@@ -81,11 +81,11 @@ Public Class frmQuestionnaireNew
         'Fin de Public Function ShowEdit(ByVal objQuestionnaire As calromex.CQuestionnaire) As calromex.CRDialog
     End Function
 
-    ''' Méthodes : frmEvent_Load()
+    ''' Méthodes : frmQuestionnaireNew_Load()
     ''' chargement forme événement
     ''' accepte en entrée : ByVal sender As System.Object, ByVal e As System.EventArgs
     ''' retour : Pas une donnée de retour
-    Private Sub frmEvent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQuestionnaireNew_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Loadlanguage()
         Me.cboTypesQuestionnaires.DataSource = gobjTypeQuestionnaires
         ' Selecting raises SelectedIndexChanged, which loads the type's model questions: the

@@ -18,7 +18,7 @@ Public Class frmSplash
     ''' Show returns at once, so DoEvents lets the splash paint before the caller carries on with
     ''' its work.
     ''' </summary>
-    Public Sub ShowSplah()
+    Public Sub ShowSplash()
         gbSplashAffiche = False
         lblTelecharger.Text = ""
         Me.Show()
@@ -56,11 +56,11 @@ Public Class frmSplash
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.Click
+    Private Sub cmdOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         Me.Close()
     End Sub
 
-    Private Sub Button1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.GotFocus
+    Private Sub cmdOk_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.GotFocus
         ' cmdOk starts hidden, so this flag stays False until the button is made visible and takes
         ' focus.
         gbSplashAffiche = True

@@ -20,13 +20,13 @@ Public Class frmLangues
         For Each fi In aryFi
             ' Each entry must lowercase back to its file's base name, because LoadConfig appends
             ' ".lng" to the chosen value.
-            strButton = UCase(Strings.Left(fi.Name.ToString, 1)) & Suppfirstchar(Replace(LCase(fi.Name), ".lng", ""), 1)
+            strButton = UCase(Strings.Left(fi.Name.ToString, 1)) & suppfirstchar(Replace(LCase(fi.Name), ".lng", ""), 1)
             lstLangues.Items.Add(strButton)
         Next
         Try
             ' Preselects the current language. A value not in the list, such as "?", leaves none
             ' selected.
-            lstLangues.SelectedItem = UCase(Strings.Left(m_strlangue, 1)) & Suppfirstchar(Replace(LCase(m_strlangue), ".lng", ""), 1)
+            lstLangues.SelectedItem = UCase(Strings.Left(m_strlangue, 1)) & suppfirstchar(Replace(LCase(m_strlangue), ".lng", ""), 1)
         Catch ex As Exception
         End Try
     End Sub

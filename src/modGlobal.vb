@@ -356,7 +356,7 @@ Module modGlobal
         gobjTypeQuestionnaires.Add(loTypeQuestionnaire)
     End Sub
     Public Sub LoadQuestionnaires()
-        Dim xrQuestionnaires As CQuestionnaire
+        Dim objQuestionnaire As CQuestionnaire
         Dim XmlReader As XmlTextReader
 
         ' With no file, the method returns before clearing, so questionnaires already in memory
@@ -379,11 +379,11 @@ Module modGlobal
             '---- Questionnaire
             '-------------------------
             If XmlReader.NodeType = XmlNodeType.Element And LCase(XmlReader.Name) = "questionnary" Then
-                xrQuestionnaires = New CQuestionnaire
+                objQuestionnaire = New CQuestionnaire
                 ' Load reads from the shared reader. A questionnary is kept only when it returns
                 ' True.
-                If xrQuestionnaires.Load(XmlReader) Then
-                    gobjQuestionnaires.Add(xrQuestionnaires)
+                If objQuestionnaire.Load(XmlReader) Then
+                    gobjQuestionnaires.Add(objQuestionnaire)
                 End If
             End If
         End While
@@ -461,7 +461,7 @@ Module modGlobal
         If gstrLangue = "english" Then
             LoadTypeQuestionnairesEnglish()
         Else
-            LoadTypeQuestionnairesfrench()
+            LoadTypeQuestionnairesFrench()
         End If
     End Sub
 
@@ -487,10 +487,10 @@ reloadconfig:
         Dim objSplash As frmSplash
         Dim strRepDonnees As String
         Dim dteSplashStart As Date
-        Dim TheUserAnswer As String
+        Dim strMsg As String
 
         objSplash = New frmSplash
-        objSplash.ShowSplah()
+        objSplash.ShowSplash()
 
         dteSplashStart = Now
 
@@ -536,8 +536,8 @@ reloadconfig:
             GoTo reloadconfig
         End If
 
-        TheUserAnswer = GetTextelangue("Sauvegarder les modifications ?", "Save modifications?")
-        If MsgBox(TheUserAnswer, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, NOM_APPLI) = MsgBoxResult.Yes Then
+        strMsg = GetTextelangue("Sauvegarder les modifications ?", "Save modifications?")
+        If MsgBox(strMsg, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, NOM_APPLI) = MsgBoxResult.Yes Then
             '--------------------------------
             '---- Enregistrement des données 
             '--------------------------------
