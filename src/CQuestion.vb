@@ -125,9 +125,9 @@ Public Class CQuestion
             xtr.MoveToAttribute(i)
             strAttribute = xtr.Name
             If strAttribute = "text" Then
-                m_Texte = Convert.ToString(xtr.Value)
+                m_Texte = xtr.Value
             ElseIf strAttribute Like "choice#" Then
-                m_ListeChoix.Add(Convert.ToString(xtr.Value))
+                m_ListeChoix.Add(xtr.Value)
             ElseIf strAttribute Like "count[1-5]" Then
                 m_Reponses(CInt(Right(strAttribute, 1))) = Convert.ToInt32(xtr.Value)
             End If

@@ -220,13 +220,13 @@ Public Class CQuestionnaire
             strAttribute = xtr.Name
             Select Case strAttribute
                 Case "code"
-                    m_Code = Convert.ToString(xtr.Value)
+                    m_Code = xtr.Value
                 Case "datenew"
-                    m_DateNew = Convert.ToString(xtr.Value)
+                    m_DateNew = xtr.Value
                 Case "runned"
                     ' CBool parses the "True"/"False" text written by Boolean.ToString in Save.
                     ' Any other text throws.
-                    m_Runned = CBool(Convert.ToString(xtr.Value))
+                    m_Runned = CBool(xtr.Value)
                 Case "n_meetings"
                     ' Convert.ToInt32 throws on non-numeric text, so a damaged count aborts the
                     ' whole load.

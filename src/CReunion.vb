@@ -168,9 +168,9 @@ Public Class CReunion
             strAttribute = xtr.Name
             Select Case strAttribute
                 Case "dateaff"
-                    m_DateAff = Convert.ToString(xtr.Value)
+                    m_DateAff = xtr.Value
                 Case "comment"
-                    m_Commentaire = Convert.ToString(xtr.Value)
+                    m_Commentaire = xtr.Value
                 Case "n_questions"
                     n_questions = Convert.ToInt32(xtr.Value)
             End Select

@@ -54,7 +54,7 @@ Public Class CTypeQuestionnaire
                 strAttribute = xtr.Name
                 ' The element name is compared in lower case, but the attribute name must be
                 ' exactly "code".
-                If (strAttribute = "code") Then m_Code = Convert.ToString(xtr.Value)
+                If (strAttribute = "code") Then m_Code = xtr.Value
             Next
         End If
         load = True

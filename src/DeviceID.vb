@@ -20,8 +20,7 @@ Public Class DeviceID
     Public Function GetDeviceIDApp() As String
 
         Dim monID As New DeviceID
-        Dim strID As String = monID.GetDeviceID
-        Return strID
+        Return monID.GetDeviceID
     End Function
 
     Public Function GetDeviceID() As String

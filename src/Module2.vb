@@ -54,7 +54,6 @@ Module Module2
 
     Public Function AppPath() As String
 
-        Dim path As String = System.IO.Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase).LocalPath)
-        Return path
+        Return System.IO.Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase).LocalPath)
     End Function
 End Module

@@ -133,11 +133,11 @@ Partial Public Class frmQuestionnaireEdit
             ' The list selection always follows the scrollbar value, which is the single source
             ' for the current question.
             If lstQuestions.SelectedIndex = -1 Then
-                lstQuestions.SelectedIndex = CInt(HSQuestions.Value)
+                lstQuestions.SelectedIndex = HSQuestions.Value
                 objQuestion = CType(lstQuestions.SelectedItem, CQuestion)
             Else
                 If lstQuestions.SelectedIndex <> HSQuestions.Value Then
-                    lstQuestions.SelectedIndex = CInt(HSQuestions.Value)
+                    lstQuestions.SelectedIndex = HSQuestions.Value
                 End If
                 objQuestion = CType(lstQuestions.SelectedItem, CQuestion)
             End If
@@ -509,7 +509,7 @@ Partial Public Class frmQuestionnaireEdit
         If lstQuestions.SelectedIndex < 0 Then
             Exit Sub
         End If
-        Dim objQuestion As New CQuestion
+        Dim objQuestion As CQuestion
 
         objQuestion = CType(lstQuestions.SelectedItem, CQuestion)
 

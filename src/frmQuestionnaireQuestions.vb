@@ -161,7 +161,7 @@ Public Class frmQuestionnaireQuestions
     Private Sub cmdModifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdModifier.Click
         MiseAjourQuestionsReponses()
         If lstQuestions.SelectedIndex >= 0 Then
-            Dim q As New CQuestion
+            Dim q As CQuestion
             q = lstQuestions.SelectedItem
             If q.DialogEdit = CRDialog.QuestionsModifiées Then
                 m_Return = CRDialog.QuestionsModifiées
