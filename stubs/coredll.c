@@ -1,6 +1,6 @@
 /*
  * Stand-in for the Pocket PC host: the two calls of coredll.dll, the device's system library,
- * that the program makes through Declare (Module2.SHGetSpecialFolderPath and
+ * that the program makes through Declare (modFolders.SHGetSpecialFolderPath and
  * DeviceID.KernelIoControl). Built by src/calromex.vbproj into libcoredll.so, the name under
  * which Mono finds "coredll.dll". The last error is returned in errno, which Mono reads for
  * Declare functions.

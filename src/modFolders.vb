@@ -1,7 +1,7 @@
 Imports System
 
 
-Module Module2
+Module modFolders
     ' folder Id enumeration
     Public Enum ceFolders
         PERSONAL = &H5
